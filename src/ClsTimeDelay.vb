@@ -11,7 +11,7 @@ Top:
         ' Timer restarts at 0 at midnight. Shifting the start back 86400 s keeps the end point
         ' reachable, e.g. start 86399.95 becomes -0.05.
         If DateAndTime.Timer < Tnow Then Tnow = Tnow - 86400
-        If DateAndTime.Timer > Tnow + CDec(PauseTime) Then GoTo Leavepause
+        If DateAndTime.Timer > Tnow + PauseTime Then GoTo Leavepause
 
         Application.DoEvents()
         GoTo Top

@@ -80,11 +80,11 @@ Class ClsVxmCommands
 
         ' Every CR gains an LF for Windows line breaks. Text that already uses CR LF would end up
         ' with CR LF LF.
-        AutoFormatCommands = Replace(AutoFormatCommands, Chr(13), Chr(13) & Chr(10))
+        AutoFormatCommands = Replace(AutoFormatCommands, vbCr, vbCrLf)
 
         ' Every semicolon, including ones inside comment text, gets two tabs before it. For
         ' example "10 I1M400;move" becomes "10 I1M400" tab tab ";move".
-        AutoFormatCommands = Replace(AutoFormatCommands, ";", vbTab & vbTab & ";")
+        AutoFormatCommands = Replace(AutoFormatCommands, ";", DblTab & ";")
     End Function
 
 #End Region 'Declares and Subroutines and Functions
