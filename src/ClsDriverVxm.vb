@@ -310,13 +310,11 @@ Class ClsDriverVxm
 
     'Return the current state in text
     Public Function VerifyState(Optional ByVal StateBuffer As String = "") As String
-        Dim TempHold As String
         ' A Nothing buffer also matches the "" case, since VB compares Nothing equal to an empty
         ' string, so the driver gets an empty string rather than Nothing.
         Select Case StateBuffer
         Case ""
-            TempHold = ""
-            VerifyState = StateCheck(TempHold)
+            VerifyState = StateCheck("")
         Case Else
             VerifyState = StateCheck(StateBuffer)
         End Select

@@ -73,10 +73,7 @@ Friend Class FrmMoveMotorAndWaitForDoneWithMotorPosition
     End Sub
 
     Private Sub FrmMoveMotorAndWaitForDoneWithMotorPosition_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' Cancel goes through a Short and back unchanged, so this handler never vetoes closing.
-        Dim Cancel As Short = eventArgs.Cancel
         Call EndMain()
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub CmdExampleRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdExampleRun.Click
