@@ -90,7 +90,7 @@ Class ClsDriverVxm
     Private Declare Function GetCurrentBaud Lib "Velmex VXM Serial Driver.dll" () As Integer
     Private Declare Function GetScanAbortStatus Lib "Velmex VXM Serial Driver.dll" () As Integer
     Private Declare Function SetScanAbortStatus Lib "Velmex VXM Serial Driver.dll" (ByRef AbortState As Integer) As Integer 'Called by VB
-    ''' <remarks>SevScanAbortStatus(true) to set to true. SetSCanAbortStatus(false) or seScanAbortStatus(0) to set to false.  Use 0 or false, and 1 or true.</remarks>
+    'SetScanAbortStatus(true) to set to true. SetScanAbortStatus(false) or SetScanAbortStatus(0) to set to false.  Use 0 or false, and 1 or true.
 
     'Control Utities
     Private Declare Function GetMotor Lib "Velmex VXM Serial Driver.dll" (ByVal MotorNumber As Integer) As Integer
